@@ -186,7 +186,8 @@ Public Class talroZa
                         'Reset the selection start
                         RTF.SelectionStart = CurrentPosition
                         'Set the Color to Default to prevent "Color Bleeding" when setting SelectionColor
-                        RTF.SelectionColor = m_TextEditor_NormalTextColor
+                        ' (not under Mono, whose RichTextBox then selects to the end of the text)
+                        If Type.GetType("Mono.Runtime") Is Nothing Then RTF.SelectionColor = m_TextEditor_NormalTextColor
                     Else
                         'Special parsing requirements (Only parse text that is being pasted in
                         If IsPastedText() Then
@@ -633,7 +634,7 @@ Public Class talroZa
 
     Public Sub Undo()
         'Actually perform the undo
-        If UndoHistoryPosition <> -1 Then
+        If UndoHistoryPosition <> -1 AndAlso UndoHistory <> vbNullString Then
             RTF.Rtf = UndoHistory
             RTF.SelectionStart = UndoHistoryPosition
             'Adjust the LineNumber panel
@@ -714,16 +715,24 @@ Public Class talroZa
     ''' Returns the match index, or -1 if not found.
     ''' </summary>
     Public Function Find(ByVal TextToFind As String) As Integer
-        Return RTF.Find(TextToFind)
+        Return SelectMatch(RTF.Find(TextToFind), TextToFind)
     End Function
     Public Function Find(ByVal TextToFind As String, ByVal Options As RichTextBoxFinds) As Integer
-        Return RTF.Find(TextToFind, Options)
+        Return SelectMatch(RTF.Find(TextToFind, Options), TextToFind)
     End Function
     Public Function Find(ByVal TextToFind As String, ByVal StartPosition As Integer, ByVal Options As RichTextBoxFinds) As Integer
-        Return RTF.Find(TextToFind, StartPosition, Options)
+        Return SelectMatch(RTF.Find(TextToFind, StartPosition, Options), TextToFind)
     End Function
     Public Function Find(ByVal TextToFind As String, ByVal StartPosition As Integer, ByVal EndPosition As Integer, ByVal Options As RichTextBoxFinds) As Integer
-        Return RTF.Find(TextToFind, StartPosition, EndPosition, Options)
+        Return SelectMatch(RTF.Find(TextToFind, StartPosition, EndPosition, Options), TextToFind)
+    End Function
+
+    ''' <summary>
+    ''' Selects the match, as the Windows box does by itself (Mono's Find leaves the selection).
+    ''' </summary>
+    Private Function SelectMatch(ByVal Index As Integer, ByVal TextToFind As String) As Integer
+        If Index >= 0 Then RTF.Select(Index, TextToFind.Length)
+        Return Index
     End Function
 #End Region
 
@@ -982,7 +991,7 @@ Public Class talroZa
                         ' Change the flag if a quotation mark is reached.
                         If currentChar = """" Then
                             QuoteFlag = Not QuoteFlag
-                        ElseIf currentChar & Mid(.Text, x, Len(m_TextEditor_CommentCharacter) - 1) = m_TextEditor_CommentCharacter Then
+                        ElseIf currentChar & Mid(.Text, x + 1, Len(m_TextEditor_CommentCharacter) - 1) = m_TextEditor_CommentCharacter Then
                             ' Check to make sure chosen comment character is not actually in a string.
                             If QuoteFlag = False Then
                                 ' Each marker found outside quotes recolours from there to the
@@ -1007,7 +1016,9 @@ Public Class talroZa
 
         'Replace the changed text
         RTF.Select(modRTF_Net.LineStartPosition(RTF), modRTF_Net.LineLength(RTF))
-        RTF.SelectedRtf = RTF_Temp.SelectedRtf
+        ' The closing \par of RTF_Temp's RTF is dropped: Mono's RichTextBox would insert it as a
+        ' line break, and it fails on inserting an empty line.
+        If Text <> "" Then RTF.SelectedRtf = Regex.Replace(RTF_Temp.SelectedRtf, "\\par\s*}\s*$", "}")
         LockUpdate(False)
         ' Clearing Modified means the next KeyUp reparses only if a key sets Modified again.
         RTF.Modified = False
@@ -1074,7 +1085,7 @@ Public Class talroZa
                 ParseText(LineText())
                 RTF.SelectionStart = StartPosition
                 'Set the Color to Default to prevent "Color Bleeding" when setting SelectionColor
-                RTF.SelectionColor = m_TextEditor_NormalTextColor
+                If Type.GetType("Mono.Runtime") Is Nothing Then RTF.SelectionColor = m_TextEditor_NormalTextColor
             Next
             'Reset the selection start
             RTF.SelectionStart = CurrentPosition
@@ -1083,7 +1094,7 @@ Public Class talroZa
             'Reset the selection start
             RTF.SelectionStart = CurrentPosition
             'Set the Color to Default to prevent "Color Bleeding" when setting SelectionColor
-            RTF.SelectionColor = m_TextEditor_NormalTextColor
+            If Type.GetType("Mono.Runtime") Is Nothing Then RTF.SelectionColor = m_TextEditor_NormalTextColor
         End If
 
         'End of Paint Lock
