@@ -169,7 +169,8 @@ Private m_DialogType As DialogTypeValue = DialogTypeValue.Find
     Private Sub cmdReplaceAll_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdReplaceAll.Click
         Dim RecolorStartPos As Integer = m_CodeBox.RTF.SelectionStart
         ' Replace All always matches case exactly, whatever chkReplaceMatchCase says. Assigning
-        ' Text drops the old coloring, hence the recolor.
+        ' Text drops the old coloring, hence the recolor. (The selection goes first, for Mono.)
+        m_CodeBox.RTF.SelectionLength = 0
         m_CodeBox.RTF.Text = Replace(m_CodeBox.RTF.Text, Me.txtFindWhat.Text, Me.txtReplace.Text, 1, -1, CompareMethod.Binary)
         m_CodeBox.RecolorCode()
         ' The old offset is restored as a number, so after replacements of another length it may

@@ -4,8 +4,7 @@ Imports System.Text.RegularExpressions
 Imports talroZa.modRTF_Net
 ''' <summary>
 ''' Code editor control built around the RichTextBox RTF, with a line number panel on the left.
-''' RTF_Temp is a hidden scratch box: a line is coloured there first and its RTF is then copied
-''' back into RTF.
+''' RTF_Temp is a hidden scratch box that holds the text being coloured or exported.
 ''' </summary>
 Public Class talroZa
 
@@ -519,6 +518,9 @@ Public Class talroZa
             Return RTF.Text
         End Get
         Set(ByVal Value As String)
+            ' The selection is dropped first: Mono's RichTextBox fails to paint when its text is
+            ' replaced while a selection is set.
+            RTF.SelectionLength = 0
             RTF.Text = Value
         End Set
     End Property
@@ -602,8 +604,9 @@ Public Class talroZa
         'Save into Undo History Variable
         UndoHistory = RTF.Rtf
         UndoHistoryPosition = RTF.SelectionStart
-        ' When HTML is on the clipboard, only the plain Text format is pasted.
-        If Clipboard.GetDataObject.GetDataPresent(DataFormats.Html, False) = True Then
+        ' When HTML is on the clipboard, only the plain Text format is pasted; under Mono always,
+        ' as its RichTextBox pastes RTF with one more line break.
+        If Clipboard.GetDataObject.GetDataPresent(DataFormats.Html, False) = True Or Type.GetType("Mono.Runtime") IsNot Nothing Then
             RTF.Paste(DataFormats.GetFormat(DataFormats.Text))
         Else
             RTF.Paste()
@@ -635,7 +638,9 @@ Public Class talroZa
     Public Sub Undo()
         'Actually perform the undo
         If UndoHistoryPosition <> -1 AndAlso UndoHistory <> vbNullString Then
-            RTF.Rtf = UndoHistory
+            ' Without its closing \par, which Mono's RichTextBox would read as one more line.
+            RTF.SelectionLength = 0
+            RTF.Rtf = Regex.Replace(UndoHistory, "\\par\s*}\s*$", "}")
             RTF.SelectionStart = UndoHistoryPosition
             'Adjust the LineNumber panel
             If m_Sidebar_ShowLineNumbers Then
@@ -697,6 +702,7 @@ Public Class talroZa
     Public Sub Clear()
         UndoHistory = RTF.Rtf
         UndoHistoryPosition = RTF.SelectionStart
+        RTF.SelectionLength = 0
         RTF.Clear()
         'Adjust the LineNumber panel
         If m_Sidebar_ShowLineNumbers Then
@@ -921,9 +927,9 @@ Public Class talroZa
     End Sub
 
     ''' <summary>
-    ''' Colours one line's text in RTF_Temp and writes the result over the line that holds RTF's
-    ''' caret. The caller must put the caret on the same line whose text it passes in, or
-    ''' another line gets overwritten.
+    ''' Colours one line's text, read in RTF_Temp, over the line that holds RTF's caret. The
+    ''' caller must put the caret on the same line whose text it passes in, or another line gets
+    ''' coloured.
     ''' </summary>
     Private Sub ParseText(ByVal Text As String)
         Dim RegexMyMatch As Match
@@ -947,22 +953,32 @@ Public Class talroZa
 
         RTF_Temp.Clear()
         RTF_Temp.Text = Text
+        ' The line is coloured in place, from its first character in RTF. (Copying RTF_Temp's RTF
+        ' over the line loses or shifts one-character colour runs in Mono's RichTextBox.)
+        Dim LineStart As Integer = modRTF_Net.LineStartPosition(RTF)
 
         'Control repainting of the text until function has completed
         LockUpdate(True)
 
+        ' The whole line is reset to normal colour first, so colours left over from an earlier
+        ' state are cleared.
+        If Text <> "" Then
+            RTF.Select(LineStart, Len(Text))
+            RTF.SelectionColor = m_TextEditor_NormalTextColor
+        End If
+
         With RTF_Temp
             'Keywords
             For Each RegexMyMatch In Regex.Matches(.Text, FinalRegexKeywordPattern, RegexOptions.Multiline)
-                .Select(RegexMyMatch.Index, RegexMyMatch.Length)
-                .SelectionColor = m_TextEditor_KeywordTextColor
+                RTF.Select(LineStart + RegexMyMatch.Index, RegexMyMatch.Length)
+                RTF.SelectionColor = m_TextEditor_KeywordTextColor
                 Flag1 = True
             Next
 
             'Matches all quotations (used to prevent splitting strings)
             For Each RegexMyMatch In Regex.Matches(.Text, "\""+.*\""+", RegexOptions.Singleline)
-                .Select(RegexMyMatch.Index, RegexMyMatch.Length)
-                .SelectionColor = m_TextEditor_NormalTextColor
+                RTF.Select(LineStart + RegexMyMatch.Index, RegexMyMatch.Length)
+                RTF.SelectionColor = m_TextEditor_NormalTextColor
                 Flag1 = True
                 QuoteFlag = True
             Next
@@ -976,8 +992,8 @@ Public Class talroZa
                     CommentEnd = Len(.Text)
                     ' InStr is one based and Select is zero based. For "x = 1 ' c" with
                     ' comment character "'", InStr gives 7 and the selection starts at 6.
-                    .Select((CommentStart - 1), CommentEnd)
-                    .SelectionColor = m_TextEditor_CommentTextColor
+                    RTF.Select(LineStart + (CommentStart - 1), CommentEnd - CommentStart + 1)
+                    RTF.SelectionColor = m_TextEditor_CommentTextColor
                     Flag1 = True
                 Else 'Within a string
                     ' QuoteFlag is reused below as the "inside a string" state for the walk,
@@ -996,8 +1012,8 @@ Public Class talroZa
                             If QuoteFlag = False Then
                                 ' Each marker found outside quotes recolours from there to the
                                 ' end of the line.
-                                .Select((x - 1), Len(.Text))
-                                .SelectionColor = m_TextEditor_CommentTextColor
+                                RTF.Select(LineStart + (x - 1), Len(.Text) - x + 1)
+                                RTF.SelectionColor = m_TextEditor_CommentTextColor
                                 Flag1 = True
                             End If
                         End If
@@ -1005,20 +1021,9 @@ Public Class talroZa
                 End If
             End If
         End With
+        ' The caret ends after the line, as after pasting the line over it.
+        RTF.Select(LineStart + Len(Text), 0)
 
-        RTF_Temp.SelectAll()
-        ' With no match at all, the whole line is reset to normal colour, so colours left over
-        ' from an earlier state are cleared.
-        If Flag1 = False Then
-            RTF_Temp.SelectAll()
-            RTF_Temp.SelectionColor = m_TextEditor_NormalTextColor
-        End If
-
-        'Replace the changed text
-        RTF.Select(modRTF_Net.LineStartPosition(RTF), modRTF_Net.LineLength(RTF))
-        ' The closing \par of RTF_Temp's RTF is dropped: Mono's RichTextBox would insert it as a
-        ' line break, and it fails on inserting an empty line.
-        If Text <> "" Then RTF.SelectedRtf = Regex.Replace(RTF_Temp.SelectedRtf, "\\par\s*}\s*$", "}")
         LockUpdate(False)
         ' Clearing Modified means the next KeyUp reparses only if a key sets Modified again.
         RTF.Modified = False

@@ -87,10 +87,12 @@ Public Class Form1
         If file <> "" Then
             If SaveFileDialog1.ShowDialog = Windows.Forms.DialogResult.OK Then
                 CType(KryptonNavigator1.SelectedPage.Controls(0), FastColoredTextBoxNS.FastColoredTextBox).SaveToFile(file, System.Text.Encoding.UTF8)
+                KryptonNavigator1.Pages.Remove(KryptonNavigator1.SelectedPage)
             End If
         Else
             If SaveFileDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
                 CType(KryptonNavigator1.SelectedPage.Controls(0), FastColoredTextBoxNS.FastColoredTextBox).SaveToFile(SaveFileDialog1.FileName, System.Text.Encoding.UTF8)
+                KryptonNavigator1.Pages.Remove(KryptonNavigator1.SelectedPage)
             End If
         End If
     End Sub

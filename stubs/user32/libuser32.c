@@ -20,9 +20,11 @@ static MonoPtr method;
 int SendMessageA(int hwnd, int msg, int wParam, int lParam)
 {
     if (!method) {
+        /* The path of this file, found from a static of its own: SendMessageA may resolve to
+           the one in Mono's libMonoSupportW. */
         Dl_info info;
         char path[4096];
-        if (!dladdr((void *)SendMessageA, &info) || strlen(info.dli_fname) > sizeof path - 32)
+        if (!dladdr((void *)&method, &info) || strlen(info.dli_fname) > sizeof path - 32)
             return 0;
         strcpy(path, info.dli_fname);
         char *slash = strrchr(path, '/');
