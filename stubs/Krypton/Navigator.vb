@@ -24,6 +24,14 @@ Namespace Navigator
             End Set
         End Property
 
+        ''' <summary>
+        ''' Mono's tab control reads its selected page on Enter, which comes while a removed page
+        ''' that held the focus is still counted as selected.
+        ''' </summary>
+        Protected Overrides Sub OnEnter(ByVal e As EventArgs)
+            If SelectedIndex < TabCount Then MyBase.OnEnter(e)
+        End Sub
+
         Public Sub BeginInit() Implements ISupportInitialize.BeginInit
         End Sub
 
