@@ -971,7 +971,9 @@ Public Class talroZa
             'Keywords
             For Each RegexMyMatch In Regex.Matches(.Text, FinalRegexKeywordPattern, RegexOptions.Multiline)
                 RTF.Select(LineStart + RegexMyMatch.Index, RegexMyMatch.Length)
-                RTF.SelectionColor = m_TextEditor_KeywordTextColor
+                ' An empty list matches empty words, which are left alone (Mono's box would colour
+                ' from there to the end of the text).
+                If RegexMyMatch.Length > 0 Then RTF.SelectionColor = m_TextEditor_KeywordTextColor
                 Flag1 = True
             Next
 
