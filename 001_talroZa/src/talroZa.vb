@@ -4,7 +4,7 @@ Imports System.Text.RegularExpressions
 Imports talroZa.modRTF_Net
 ''' <summary>
 ''' Code editor control built around the RichTextBox RTF, with a line number panel on the left.
-''' RTF_Temp is a hidden scratch box that holds the text being coloured or exported.
+''' RTF_Temp is a hidden scratch box that holds the text being exported.
 ''' </summary>
 Public Class talroZa
 
@@ -39,6 +39,8 @@ Public Class talroZa
 
 #End Region
 #Region "Private Variables"
+    ''' <summary>True under Mono, whose RichTextBox needs the workarounds marked below.</summary>
+    Private Shared ReadOnly OnMono As Boolean = Type.GetType("Mono.Runtime") IsNot Nothing
     Private RTF_FirstVisibleLine As Integer
     ''' <summary>
     ''' Keyword list with the delimiter replaced by "|". It is rebuilt only in the
@@ -186,7 +188,7 @@ Public Class talroZa
                         RTF.SelectionStart = CurrentPosition
                         'Set the Color to Default to prevent "Color Bleeding" when setting SelectionColor
                         ' (not under Mono, whose RichTextBox then selects to the end of the text)
-                        If Type.GetType("Mono.Runtime") Is Nothing Then RTF.SelectionColor = m_TextEditor_NormalTextColor
+                        If Not OnMono Then RTF.SelectionColor = m_TextEditor_NormalTextColor
                     Else
                         'Special parsing requirements (Only parse text that is being pasted in
                         If IsPastedText() Then
@@ -379,10 +381,7 @@ Public Class talroZa
         End Get
         Set(ByVal Value As Color)
             m_TextEditor_NormalTextColor = Value
-            ' RTF_Temp must match, because text it leaves uncoloured is copied back with its
-            ' own colour.
             RTF.ForeColor = m_TextEditor_NormalTextColor
-            RTF_Temp.ForeColor = m_TextEditor_NormalTextColor
         End Set
     End Property
 
@@ -421,8 +420,6 @@ Public Class talroZa
         Set(ByVal Value As Font)
             m_TextEditor_Font = Value
             RTF.Font = m_TextEditor_Font
-            ' RTF_Temp must match, or the copied RTF changes the font of the reparsed line.
-            RTF_Temp.Font = m_TextEditor_Font
         End Set
     End Property
 
@@ -530,7 +527,10 @@ Public Class talroZa
     ''' </summary>
     Public WriteOnly Property SetRTF() As String
         Set(ByVal Value As String)
-            RTF.Rtf = Value
+            ' Set without the selection (see Text) and without the closing \par, which Mono's
+            ' RichTextBox would read as one more line.
+            RTF.SelectionLength = 0
+            RTF.Rtf = Regex.Replace(Value, "\\par\s*}\s*$", "}")
         End Set
     End Property
 
@@ -606,7 +606,7 @@ Public Class talroZa
         UndoHistoryPosition = RTF.SelectionStart
         ' When HTML is on the clipboard, only the plain Text format is pasted; under Mono always,
         ' as its RichTextBox pastes RTF with one more line break.
-        If Clipboard.GetDataObject.GetDataPresent(DataFormats.Html, False) = True Or Type.GetType("Mono.Runtime") IsNot Nothing Then
+        If Clipboard.GetDataObject.GetDataPresent(DataFormats.Html, False) = True Or OnMono Then
             RTF.Paste(DataFormats.GetFormat(DataFormats.Text))
         Else
             RTF.Paste()
@@ -638,9 +638,7 @@ Public Class talroZa
     Public Sub Undo()
         'Actually perform the undo
         If UndoHistoryPosition <> -1 AndAlso UndoHistory <> vbNullString Then
-            ' Without its closing \par, which Mono's RichTextBox would read as one more line.
-            RTF.SelectionLength = 0
-            RTF.Rtf = Regex.Replace(UndoHistory, "\\par\s*}\s*$", "}")
+            SetRTF = UndoHistory
             RTF.SelectionStart = UndoHistoryPosition
             'Adjust the LineNumber panel
             If m_Sidebar_ShowLineNumbers Then
@@ -927,13 +925,11 @@ Public Class talroZa
     End Sub
 
     ''' <summary>
-    ''' Colours one line's text, read in RTF_Temp, over the line that holds RTF's caret. The
-    ''' caller must put the caret on the same line whose text it passes in, or another line gets
-    ''' coloured.
+    ''' Colours one line's text over the line that holds RTF's caret. The caller must put the
+    ''' caret on the same line whose text it passes in, or another line gets coloured.
     ''' </summary>
     Private Sub ParseText(ByVal Text As String)
         Dim RegexMyMatch As Match
-        Dim Flag1 As Boolean
         Dim currentChar As String = ""
         Dim x As Integer = 0
         Dim CommentStart As Integer = 0
@@ -951,10 +947,8 @@ Public Class talroZa
         ' match can take in the whitespace after the keyword.
         FinalRegexKeywordPattern = String.Format(strRegexExpression, RegexKeywordList)
 
-        RTF_Temp.Clear()
-        RTF_Temp.Text = Text
-        ' The line is coloured in place, from its first character in RTF. (Copying RTF_Temp's RTF
-        ' over the line loses or shifts one-character colour runs in Mono's RichTextBox.)
+        ' The line is coloured in place, from its first character in RTF. (Copying its RTF from a
+        ' scratch box over the line loses or shifts one-character colour runs in Mono's RichTextBox.)
         Dim LineStart As Integer = modRTF_Net.LineStartPosition(RTF)
 
         'Control repainting of the text until function has completed
@@ -967,62 +961,56 @@ Public Class talroZa
             RTF.SelectionColor = m_TextEditor_NormalTextColor
         End If
 
-        With RTF_Temp
-            'Keywords
-            For Each RegexMyMatch In Regex.Matches(.Text, FinalRegexKeywordPattern, RegexOptions.Multiline)
-                RTF.Select(LineStart + RegexMyMatch.Index, RegexMyMatch.Length)
-                ' An empty list matches empty words, which are left alone (Mono's box would colour
-                ' from there to the end of the text).
-                If RegexMyMatch.Length > 0 Then RTF.SelectionColor = m_TextEditor_KeywordTextColor
-                Flag1 = True
-            Next
+        'Keywords
+        For Each RegexMyMatch In Regex.Matches(Text, FinalRegexKeywordPattern, RegexOptions.Multiline)
+            RTF.Select(LineStart + RegexMyMatch.Index, RegexMyMatch.Length)
+            ' An empty list matches empty words, which are left alone (Mono's box would colour
+            ' from there to the end of the text).
+            If RegexMyMatch.Length > 0 Then RTF.SelectionColor = m_TextEditor_KeywordTextColor
+        Next
 
-            'Matches all quotations (used to prevent splitting strings)
-            For Each RegexMyMatch In Regex.Matches(.Text, "\""+.*\""+", RegexOptions.Singleline)
-                RTF.Select(LineStart + RegexMyMatch.Index, RegexMyMatch.Length)
-                RTF.SelectionColor = m_TextEditor_NormalTextColor
-                Flag1 = True
-                QuoteFlag = True
-            Next
+        'Matches all quotations (used to prevent splitting strings)
+        For Each RegexMyMatch In Regex.Matches(Text, "\""+.*\""+", RegexOptions.Singleline)
+            RTF.Select(LineStart + RegexMyMatch.Index, RegexMyMatch.Length)
+            RTF.SelectionColor = m_TextEditor_NormalTextColor
+            QuoteFlag = True
+        Next
 
-            'Comments
-            CommentStart = InStr(.Text, m_TextEditor_CommentCharacter)
-            If CommentStart > 0 Then
-                ' QuoteFlag is True when any quote matched on the line. In that case a
-                ' character walk decides which comment markers sit outside quotes.
-                If QuoteFlag = False Then 'Not within a string
-                    CommentEnd = Len(.Text)
-                    ' InStr is one based and Select is zero based. For "x = 1 ' c" with
-                    ' comment character "'", InStr gives 7 and the selection starts at 6.
-                    RTF.Select(LineStart + (CommentStart - 1), CommentEnd - CommentStart + 1)
-                    RTF.SelectionColor = m_TextEditor_CommentTextColor
-                    Flag1 = True
-                Else 'Within a string
-                    ' QuoteFlag is reused below as the "inside a string" state for the walk,
-                    ' so it starts at False.
-                    QuoteFlag = False
-                    x = 0
-                    UseSingleComments = False
-                    For x = 1 To Len(.Text)
-                        currentChar = Mid(.Text, x, 1)
+        'Comments
+        CommentStart = InStr(Text, m_TextEditor_CommentCharacter)
+        If CommentStart > 0 Then
+            ' QuoteFlag is True when any quote matched on the line. In that case a
+            ' character walk decides which comment markers sit outside quotes.
+            If QuoteFlag = False Then 'Not within a string
+                CommentEnd = Len(Text)
+                ' InStr is one based and Select is zero based. For "x = 1 ' c" with
+                ' comment character "'", InStr gives 7 and the selection starts at 6.
+                RTF.Select(LineStart + (CommentStart - 1), CommentEnd - CommentStart + 1)
+                RTF.SelectionColor = m_TextEditor_CommentTextColor
+            Else 'Within a string
+                ' QuoteFlag is reused below as the "inside a string" state for the walk,
+                ' so it starts at False.
+                QuoteFlag = False
+                x = 0
+                UseSingleComments = False
+                For x = 1 To Len(Text)
+                    currentChar = Mid(Text, x, 1)
 
-                        ' Change the flag if a quotation mark is reached.
-                        If currentChar = """" Then
-                            QuoteFlag = Not QuoteFlag
-                        ElseIf currentChar & Mid(.Text, x + 1, Len(m_TextEditor_CommentCharacter) - 1) = m_TextEditor_CommentCharacter Then
-                            ' Check to make sure chosen comment character is not actually in a string.
-                            If QuoteFlag = False Then
-                                ' Each marker found outside quotes recolours from there to the
-                                ' end of the line.
-                                RTF.Select(LineStart + (x - 1), Len(.Text) - x + 1)
-                                RTF.SelectionColor = m_TextEditor_CommentTextColor
-                                Flag1 = True
-                            End If
+                    ' Change the flag if a quotation mark is reached.
+                    If currentChar = """" Then
+                        QuoteFlag = Not QuoteFlag
+                    ElseIf currentChar & Mid(Text, x + 1, Len(m_TextEditor_CommentCharacter) - 1) = m_TextEditor_CommentCharacter Then
+                        ' Check to make sure chosen comment character is not actually in a string.
+                        If QuoteFlag = False Then
+                            ' Each marker found outside quotes recolours from there to the
+                            ' end of the line.
+                            RTF.Select(LineStart + (x - 1), Len(Text) - x + 1)
+                            RTF.SelectionColor = m_TextEditor_CommentTextColor
                         End If
-                    Next
-                End If
+                    End If
+                Next
             End If
-        End With
+        End If
         ' The caret ends after the line, as after pasting the line over it.
         RTF.Select(LineStart + Len(Text), 0)
 
@@ -1092,7 +1080,7 @@ Public Class talroZa
                 ParseText(LineText())
                 RTF.SelectionStart = StartPosition
                 'Set the Color to Default to prevent "Color Bleeding" when setting SelectionColor
-                If Type.GetType("Mono.Runtime") Is Nothing Then RTF.SelectionColor = m_TextEditor_NormalTextColor
+                If Not OnMono Then RTF.SelectionColor = m_TextEditor_NormalTextColor
             Next
             'Reset the selection start
             RTF.SelectionStart = CurrentPosition
@@ -1101,7 +1089,7 @@ Public Class talroZa
             'Reset the selection start
             RTF.SelectionStart = CurrentPosition
             'Set the Color to Default to prevent "Color Bleeding" when setting SelectionColor
-            If Type.GetType("Mono.Runtime") Is Nothing Then RTF.SelectionColor = m_TextEditor_NormalTextColor
+            If Not OnMono Then RTF.SelectionColor = m_TextEditor_NormalTextColor
         End If
 
         'End of Paint Lock

@@ -80,8 +80,7 @@ Public Class FastColoredTextBox
 
     Public Sub Redo()
         If RedoHistory Is Nothing Then Return
-        RTF.SelectionLength = 0
-        RTF.Rtf = System.Text.RegularExpressions.Regex.Replace(RedoHistory, "\\par\s*}\s*$", "}")
+        SetRTF = RedoHistory
         RedoHistory = Nothing
     End Sub
 End Class
