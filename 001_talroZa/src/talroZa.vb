@@ -604,6 +604,7 @@ Public Class talroZa
         'Save into Undo History Variable
         UndoHistory = RTF.Rtf
         UndoHistoryPosition = RTF.SelectionStart
+        CurrentPosition = RTF.SelectionStart
         ' When HTML is on the clipboard, only the plain Text format is pasted; under Mono always,
         ' as its RichTextBox pastes RTF with one more line break.
         If Clipboard.GetDataObject.GetDataPresent(DataFormats.Html, False) = True Or OnMono Then
@@ -617,6 +618,12 @@ Public Class talroZa
                 ParsePastedText(True)
             End If
         End If
+        'Adjust the LineNumber panel
+        If m_Sidebar_ShowLineNumbers Then
+            LockUpdate(True)
+            Panel_LineNumbers.Invalidate()
+            LockUpdate(False)
+        End If
         'Reset the paste flag
         PasteFlag = False
     End Sub
@@ -624,12 +631,19 @@ Public Class talroZa
     Public Sub Paste(ByVal clipFormat As DataFormats.Format)
         UndoHistory = RTF.Rtf
         UndoHistoryPosition = RTF.SelectionStart
+        CurrentPosition = RTF.SelectionStart
         RTF.Paste(clipFormat)
         If m_TextEditor_ColorCode Then
             'Specially parse the text
             If IsPastedText() Then
                 ParsePastedText(True)
             End If
+        End If
+        'Adjust the LineNumber panel
+        If m_Sidebar_ShowLineNumbers Then
+            LockUpdate(True)
+            Panel_LineNumbers.Invalidate()
+            LockUpdate(False)
         End If
         'Reset the paste flag
         PasteFlag = False
@@ -682,10 +696,17 @@ Public Class talroZa
     Public Sub AppendText(ByVal text As String)
         UndoHistory = RTF.Rtf
         UndoHistoryPosition = RTF.SelectionStart
+        CurrentPosition = RTF.TextLength
         RTF.AppendText(text)
         ' Unlike Paste, this parses without checking the clipboard formats.
         If m_TextEditor_ColorCode Then 'Specially parse the text
             ParsePastedText(True)
+        End If
+        'Adjust the LineNumber panel
+        If m_Sidebar_ShowLineNumbers Then
+            LockUpdate(True)
+            Panel_LineNumbers.Invalidate()
+            LockUpdate(False)
         End If
     End Sub
 

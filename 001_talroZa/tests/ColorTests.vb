@@ -33,16 +33,26 @@ Public Class ColorTests
     End Sub
 
     <Fact>
-    Public Sub PasteAndAppendTextColourEveryNewLine()
+    Public Sub PasteAndAppendTextColourEveryNewLineFromTheInsertPointAndRepaintTheSidebar()
         Dim box As talroZa = NewBox()
+        Dim sidebarPaints As Integer = 0
+        AddHandler box.Panel_LineNumbers.Paint, Sub(s, e) sidebarPaints += 1
+        ' Each call starts where the last call left the position: past the end of the new text.
+        box.AppendText("x" & vbLf & "y" & vbLf & "z z z z z")
+        box.Text = ""
         Clipboard.SetText("If a" & vbLf & "' b")
         box.Paste()
         Assert.Equal(Color.Blue.ToArgb(), ColorOf(box, 0, 2).ToArgb())
         Assert.Equal(Color.Green.ToArgb(), ColorOf(box, 5, 3).ToArgb())
-        box.AppendText(vbLf & "As c" & vbLf & "Then ' d")
-        Assert.Equal(Color.Blue.ToArgb(), ColorOf(box, 9, 2).ToArgb())
-        Assert.Equal(Color.Blue.ToArgb(), ColorOf(box, 14, 4).ToArgb())
-        Assert.Equal(Color.Green.ToArgb(), ColorOf(box, 19, 3).ToArgb())
+        box.Text = ""
+        Application.DoEvents()
+        sidebarPaints = 0
+        box.AppendText("As c" & vbLf & "Then ' d")
+        Application.DoEvents()
+        Assert.True(sidebarPaints > 0)
+        Assert.Equal(Color.Blue.ToArgb(), ColorOf(box, 0, 2).ToArgb())
+        Assert.Equal(Color.Blue.ToArgb(), ColorOf(box, 5, 4).ToArgb())
+        Assert.Equal(Color.Green.ToArgb(), ColorOf(box, 10, 3).ToArgb())
         Close(box)
     End Sub
 
