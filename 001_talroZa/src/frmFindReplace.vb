@@ -50,19 +50,19 @@ Private m_DialogType As DialogTypeValue = DialogTypeValue.Find
 
     End Sub
     ''' <summary>
-    ''' For example, SelectionStart 5 gives an InStr start of 7, which is index 6, so a match
-    ''' beginning at index 5 is passed over.
+    ''' For example, a selection at index 5 gives an InStr start of 7, which is index 6, so the
+    ''' selected match is passed over; a bare caret at index 5 gives 6, so a match there is found.
     ''' </summary>
     Private Sub FindTextDownward()
         'this sub assumes the selection is at the point where you want the forward search to have
         'its origin, but I dont want the search to find the same text that is currently selected
         'so I add two to the start position. one for the character one to the right and one for
-        'the selected character. I should see if this works in a right-to-left text control though
-        'because then you would reverse your direction.. i hope
-        FindStartPosition = m_CodeBox.RTF.SelectionStart + 2
+        'the selected character (just one with no selection). I should see if this works in a
+        'right-to-left text control though because then you would reverse your direction.. i hope
+        FindStartPosition = m_CodeBox.RTF.SelectionStart + If(m_CodeBox.RTF.SelectionLength > 0, 2, 1)
 
         ' With a start past the text, report no match without calling InStr.
-        If FindStartPosition >= m_CodeBox.RTF.Text.Length Then
+        If FindStartPosition > m_CodeBox.RTF.Text.Length Then
             MessageBox.Show("No occurances of """ & Me.SearchText & """ were found", "Finished Find" _
                             , MessageBoxButtons.OK, MessageBoxIcon.Information _
                             , MessageBoxDefaultButton.Button1, MessageBoxOptions.DefaultDesktopOnly)
@@ -94,13 +94,12 @@ Private m_DialogType As DialogTypeValue = DialogTypeValue.Find
     Private Sub FindTextUpward()
         'this sub assumes the selection is at the point where you want the reverse search to have
         'its origin, but I dont want the search to find the same text that is currently selected
-        'so I subtract one from the  start position. one for the selected character
+        'so the search only takes in the characters before the selection start
         'I should see if this works in a right-to-left text control though
         'because then you would reverse your direction.. i hope
-        FindStartPosition = m_CodeBox.RTF.SelectionStart - 1
+        FindStartPosition = m_CodeBox.RTF.SelectionStart
 
-        ' InStrRev reads a start of -1 as the whole string, so a selection at index 0 would
-        ' otherwise search everything; stop here instead.
+        ' InStrRev rejects a start of 0, so a selection at index 0 stops here instead.
         If FindStartPosition <= 0 Then
             MessageBox.Show("No occurances of """ & Me.SearchText & """ were found", "Finished Find" _
                             , MessageBoxButtons.OK, MessageBoxIcon.Information _

@@ -26,7 +26,7 @@ Module modExportToHtml
 
         ' The size comes from SizeInPoints, so a 9.75 point font gives "font-size:9.75pt;".
         Header = "<html><head><title>Source Code</title></head><body style=" & Chr(34) & _
-            "font-family:" & TextFont.Name & "; font-size:" & TextFont.SizeInPoints & "pt;" & Chr(34) & ">"
+            "font-family:" & TextFont.Name & "; font-size:" & TextFont.SizeInPoints.ToString(Globalization.CultureInfo.InvariantCulture) & "pt;" & Chr(34) & ">"
         Footer = "</body></html>"
 
         If ColorCode Then
@@ -43,9 +43,9 @@ Module modExportToHtml
         Else
             With HTML
                 If IncludeHeader = True Then .Append(Header)
-                ' Only line feeds and tabs are converted on this path. Each tab becomes five
-                ' non-breaking spaces.
-                .Append(Replace(Replace(RTF.Text, vbLf, "<br>"), vbTab, "&nbsp;&nbsp;&nbsp;&nbsp;&nbsp;"))
+                ' The text is HTML-encoded, then line feeds and tabs are converted. Each tab becomes
+                ' five non-breaking spaces.
+                .Append(Replace(Replace(Net.WebUtility.HtmlEncode(RTF.Text), vbLf, "<br>"), vbTab, "&nbsp;&nbsp;&nbsp;&nbsp;&nbsp;"))
                 If IncludeFooter = True Then .Append(Footer)
             End With
         End If
@@ -71,7 +71,7 @@ Module modExportToHtml
         Dim Footer As String
 
         Header = "<html><head><title>Source Code</title></head><body style=" & Chr(34) & _
-            "font-family:" & TextFont.Name & "; font-size:" & TextFont.SizeInPoints & "pt;" & Chr(34) & ">"
+            "font-family:" & TextFont.Name & "; font-size:" & TextFont.SizeInPoints.ToString(Globalization.CultureInfo.InvariantCulture) & "pt;" & Chr(34) & ">"
         Footer = "</body></html>"
 
         If ColorCode Then
@@ -88,7 +88,7 @@ Module modExportToHtml
         Else
             With HTML
                 .Append(Header)
-                .Append(Replace(Replace(RTF.Text, vbLf, "<br>"), vbTab, "&nbsp;&nbsp;&nbsp;&nbsp;&nbsp;"))
+                .Append(Replace(Replace(Net.WebUtility.HtmlEncode(RTF.Text), vbLf, "<br>"), vbTab, "&nbsp;&nbsp;&nbsp;&nbsp;&nbsp;"))
                 .Append(Footer)
             End With
         End If
@@ -169,12 +169,12 @@ Module modExportToHtml
 
                         ' This compares the current character plus the next
                         ' Len(CommentCharacter)-1 characters. With "//", "a // b" matches at the
-                        ' first slash. An empty CommentCharacter makes Mid throw.
-                        If (Char_Renamed & Mid(Line, j + 1, Len(CommentCharacter) - 1) _
+                        ' first slash. An empty CommentCharacter marks no comment.
+                        If CommentCharacter <> "" AndAlso (Char_Renamed & Mid(Line, j + 1, Len(CommentCharacter) - 1) _
                             = CommentCharacter) AndAlso Not Quote Then
-                            ' The pending word is kept, and the rest of the line goes inside the
-                            ' comment tag.
-                            Word &= CommentTag & Mid(Line, j) & EndTag
+                            ' The pending word is kept, and the rest of the line goes, encoded,
+                            ' inside the comment tag.
+                            Word &= CommentTag & Net.WebUtility.HtmlEncode(Mid(Line, j)) & EndTag
                             Processing &= Word & " "
                             ' don't process rest of the line because its a comment
                             ProcessLine = False

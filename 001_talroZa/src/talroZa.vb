@@ -85,8 +85,8 @@ Public Class talroZa
 
     'Used to trigger a repaint of the line number sidebar
     Private Sub RTF_SelectionChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles RTF.SelectionChanged
-        Dim VisibleLine As Integer
-        If RTF_FirstVisibleLine < VisibleLine Then
+        Dim VisibleLine As Integer = FirstVisibleLine()
+        If RTF_FirstVisibleLine <> VisibleLine Then
             RTF_FirstVisibleLine = VisibleLine
             If m_Sidebar_ShowLineNumbers Then
                 'Adjust the LineNumber panel
@@ -999,7 +999,8 @@ Public Class talroZa
 
         'Comments
         CommentStart = InStr(Text, m_TextEditor_CommentCharacter)
-        If CommentStart > 0 Then
+        ' An empty comment character marks no comment (InStr would find it at 1).
+        If CommentStart > 0 AndAlso m_TextEditor_CommentCharacter <> "" Then
             ' QuoteFlag is True when any quote matched on the line. In that case a
             ' character walk decides which comment markers sit outside quotes.
             If QuoteFlag = False Then 'Not within a string

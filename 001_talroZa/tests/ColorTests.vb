@@ -12,6 +12,13 @@ Public Class ColorTests
         Assert.Equal(Color.Black.ToArgb(), ColorOf(box, 4, 1).ToArgb())
         Assert.Equal(Color.Green.ToArgb(), ColorOf(box, 6, 6).ToArgb())
         Close(box)
+
+        ' With no comment character nothing is a comment.
+        box = NewBox("")
+        TypeText(box, "Dim ""a""")
+        Assert.Equal(Color.Blue.ToArgb(), ColorOf(box, 0, 3).ToArgb())
+        Assert.Equal(Color.Black.ToArgb(), ColorOf(box, 4, 3).ToArgb())
+        Close(box)
     End Sub
 
     <Fact>

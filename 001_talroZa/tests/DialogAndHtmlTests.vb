@@ -26,6 +26,14 @@ Public Class DialogAndHtmlTests
         dialog.cmdFind.PerformClick()
         Assert.Equal(4, box.RTF.SelectionStart)
         Assert.Equal(3, box.RTF.SelectionLength)
+        ' A match that ends at the caret (up), or starts at it (down), is found.
+        box.SelectText(11, 0)
+        dialog.cmdFind.PerformClick()
+        Assert.Equal(8, box.RTF.SelectionStart)
+        dialog.optDown.Checked = True
+        box.SelectText(4, 0)
+        dialog.cmdFind.PerformClick()
+        Assert.Equal(4, box.RTF.SelectionStart)
         dialog.Close()
         Close(box)
     End Sub
@@ -59,19 +67,24 @@ Public Class DialogAndHtmlTests
     Public Sub HtmlExportTagsKeywordsAndCommentsAndWritesTheFile()
         Dim box As talroZa = NewBox()
         box.TextEditor_KeywordList = "As,Dim"
-        box.Text = "Dim x ' c" & vbLf & "y As z"
+        box.Text = "Dim x ' c<d" & vbLf & "y As z"
         Dim header As String = "<html><head><title>Source Code</title></head><body style=""font-family:" &
             box.TextEditor_Font.Name & "; font-size:8pt;"">"
-        Dim body As String = "<font color=""Blue"">Dim</font> x <font color=""Green"">' c </font> <br>" &
+        Dim body As String = "<font color=""Blue"">Dim</font> x <font color=""Green"">&#39; c&lt;d </font> <br>" &
             "y <font color=""Blue"">As</font> z <br>"
         Assert.Equal(header & body & "</body></html>", box.ConvertToHTML())
-        Assert.Equal("Dim x ' c<br>y As z", box.ConvertToHTML(False, False, False))
-        Assert.Equal("Dim x ' c" & vbLf & "y As z", box.Text)
+        Assert.Equal("Dim x &#39; c&lt;d<br>y As z", box.ConvertToHTML(False, False, False))
+        Assert.Equal("Dim x ' c<d" & vbLf & "y As z", box.Text)
 
         Dim path As String = IO.Path.GetTempFileName()
         box.ExportToHtml(path)
         Assert.Equal(header & body & "</body></html>", File.ReadAllText(path))
         File.Delete(path)
+
+        box.TextEditor_CommentCharacter = ""
+        box.Text = "a < b & c ' d"
+        Assert.Equal("a &lt; b &amp; c ' d <br>", box.ConvertToHTML(False, False, True))
+        Assert.Equal("a &lt; b &amp; c &#39; d", box.ConvertToHTML(False, False, False))
         Close(box)
     End Sub
 End Class

@@ -34,7 +34,7 @@ Public Class LineTests
         box.LoadFile(path, RichTextBoxStreamType.PlainText)
         Assert.Equal("Dim a" & vbLf & "' note", box.Text.Replace(vbCr, "").TrimEnd(CChar(vbLf)))
         box.Undo()
-        Assert.DoesNotContain("old text", box.Text)
+        Assert.Equal("Dim a" & vbLf & "' note", box.Text.Replace(vbCr, "").TrimEnd(CChar(vbLf)))
         File.Delete(path)
         Close(box)
     End Sub

@@ -430,7 +430,7 @@ Partial Class Form1
         '
         Me.SQLToolStripMenuItem.Name = "SQLToolStripMenuItem"
         Me.SQLToolStripMenuItem.ShortcutKeys = CType(((System.Windows.Forms.Keys.Control Or System.Windows.Forms.Keys.Shift) _
-                    Or System.Windows.Forms.Keys.S), System.Windows.Forms.Keys)
+                    Or System.Windows.Forms.Keys.Q), System.Windows.Forms.Keys)
         Me.SQLToolStripMenuItem.Size = New System.Drawing.Size(181, 22)
         Me.SQLToolStripMenuItem.Text = "SQL"
         '
@@ -452,7 +452,7 @@ Partial Class Form1
         'RunToolStripMenuItem1
         '
         Me.RunToolStripMenuItem1.Name = "RunToolStripMenuItem1"
-        Me.RunToolStripMenuItem1.ShortcutKeys = CType((System.Windows.Forms.Keys.Control Or System.Windows.Forms.Keys.R), System.Windows.Forms.Keys)
+        Me.RunToolStripMenuItem1.ShortcutKeys = System.Windows.Forms.Keys.F5
         Me.RunToolStripMenuItem1.Size = New System.Drawing.Size(182, 22)
         Me.RunToolStripMenuItem1.Text = "&Run..."
         '

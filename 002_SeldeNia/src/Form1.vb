@@ -14,7 +14,15 @@ Public Class Form1
         txt.Dock = DockStyle.Fill
         KryptonNavigator1.SelectedPage.Controls.Add(txt)
     End Sub
-    Dim file As String
+    ''' <summary>The file of the selected tab, kept with its page.</summary>
+    Property file As String
+        Get
+            Return CStr(KryptonNavigator1.SelectedPage.Tag)
+        End Get
+        Set(ByVal Value As String)
+            KryptonNavigator1.SelectedPage.Tag = Value
+        End Set
+    End Property
     Dim charCount As Integer
 
     Private Sub Form1_FormClosing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
@@ -85,8 +93,9 @@ Public Class Form1
     End Sub
     Private Sub CloseTabToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CloseTabToolStripMenuItem.Click
         If file <> "" Then
+            SaveFileDialog1.FileName = file
             If SaveFileDialog1.ShowDialog = Windows.Forms.DialogResult.OK Then
-                CType(KryptonNavigator1.SelectedPage.Controls(0), FastColoredTextBoxNS.FastColoredTextBox).SaveToFile(file, System.Text.Encoding.UTF8)
+                CType(KryptonNavigator1.SelectedPage.Controls(0), FastColoredTextBoxNS.FastColoredTextBox).SaveToFile(SaveFileDialog1.FileName, System.Text.Encoding.UTF8)
                 KryptonNavigator1.Pages.Remove(KryptonNavigator1.SelectedPage)
             End If
         Else
@@ -95,6 +104,7 @@ Public Class Form1
                 KryptonNavigator1.Pages.Remove(KryptonNavigator1.SelectedPage)
             End If
         End If
+        If KryptonNavigator1.Pages.Count = 0 Then newtab()
     End Sub
 
     Private Sub ExitToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ExitToolStripMenuItem.Click
@@ -103,8 +113,11 @@ Public Class Form1
 
     Private Sub SaveToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SaveToolStripMenuItem.Click
         If file <> "" Then
+            SaveFileDialog1.FileName = file
             If SaveFileDialog1.ShowDialog = Windows.Forms.DialogResult.OK Then
-                CType(KryptonNavigator1.SelectedPage.Controls(0), FastColoredTextBoxNS.FastColoredTextBox).SaveToFile(file, System.Text.Encoding.UTF8)
+                CType(KryptonNavigator1.SelectedPage.Controls(0), FastColoredTextBoxNS.FastColoredTextBox).SaveToFile(SaveFileDialog1.FileName, System.Text.Encoding.UTF8)
+                file = SaveFileDialog1.FileName
+                KryptonNavigator1.SelectedPage.Text = file
             End If
         Else
             If SaveFileDialog1.ShowDialog = Windows.Forms.DialogResult.OK Then
@@ -139,7 +152,7 @@ Public Class Form1
     End Sub
 
     Private Sub ShowFileInExplorerToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ShowFileInExplorerToolStripMenuItem.Click
-        Process.Start("explorer.exe", """" & file & """")
+        Process.Start("explorer.exe", "/select,""" & file & """")
     End Sub
 
     Private Sub RunInBrowserToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RunInBrowserToolStripMenuItem.Click
@@ -148,6 +161,7 @@ Public Class Form1
 
     Private Sub CloseTabWithoutSavingToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CloseTabWithoutSavingToolStripMenuItem.Click
         KryptonNavigator1.Pages.Remove(KryptonNavigator1.SelectedPage)
+        If KryptonNavigator1.Pages.Count = 0 Then newtab()
     End Sub
 
     Private Sub ParagraphToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ParagraphToolStripMenuItem.Click

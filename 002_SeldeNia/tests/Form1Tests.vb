@@ -14,6 +14,25 @@ Public Class Form1Tests
         Return CType(editor.KryptonNavigator1.SelectedPage.Controls(0), FastColoredTextBox)
     End Function
 
+    ''' <summary>The file name that the last answered Save dialog proposed.</summary>
+    Private Shared proposedName As String
+
+    ''' <summary>Answers the next Save dialog as a user does: types the path and presses Save.</summary>
+    Private Shared Sub AnswerSaveDialog(ByVal path As String)
+        Dim poll As New Timer With {.Interval = 100}
+        AddHandler poll.Tick,
+            Sub(s, e)
+                Dim dialog As Form = Application.OpenForms.OfType(Of Form)().FirstOrDefault(Function(f) f.Text = "Save As")
+                If dialog Is Nothing Then Return
+                poll.Stop()
+                Dim fileName As ComboBox = dialog.Controls.OfType(Of ComboBox)().First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown)
+                proposedName = fileName.Text
+                fileName.Text = path
+                dialog.Controls.OfType(Of Button)().First(Function(b) b.Text = "Save").PerformClick()
+            End Sub
+        poll.Start()
+    End Sub
+
     <Fact>
     Public Sub StartsWithOneHtmlTabAndNewTabAddsAnotherThatCloseTabRemoves()
         Dim editor As Form1 = StartEditor()
@@ -31,8 +50,39 @@ Public Class Form1Tests
         editor.CloseTabWithoutSavingToolStripMenuItem.PerformClick()
         Assert.Equal(1, editor.KryptonNavigator1.Pages.Count)
         Assert.Equal("first", Box(editor).Text)
+        ' Closing the last tab leaves a new one for the menus to work on.
+        editor.CloseTabWithoutSavingToolStripMenuItem.PerformClick()
+        Assert.Equal(1, editor.KryptonNavigator1.Pages.Count)
+        Assert.Equal("", Box(editor).Text)
         editor.ExitToolStripMenuItem.PerformClick()
         Assert.True(editor.IsDisposed)
+    End Sub
+
+    <Fact>
+    Public Sub SaveWritesEachTabToTheFileChosenForItAndCloseTabSavesThenCloses()
+        Dim editor As Form1 = StartEditor()
+        Dim folder As String = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString("N"))
+        IO.Directory.CreateDirectory(folder)
+        Dim names() As String = {"a", "b", "c", "d"}.Select(Function(n) IO.Path.Combine(folder, n & ".html")).ToArray()
+        Box(editor).Text = "first"
+        AnswerSaveDialog(names(0))
+        editor.SaveToolStripMenuItem.PerformClick()
+        editor.NewToolStripMenuItem.PerformClick()
+        Box(editor).Text = "second"
+        AnswerSaveDialog(names(1))
+        editor.SaveToolStripMenuItem.PerformClick()
+        AnswerSaveDialog(names(2))
+        editor.SaveToolStripMenuItem.PerformClick()
+        Assert.Equal(names(2), editor.KryptonNavigator1.SelectedPage.Text)
+        ' The first tab keeps its own file.
+        editor.KryptonNavigator1.SelectedPage = CType(editor.KryptonNavigator1.Pages(0), ComponentFactory.Krypton.Navigator.KryptonPage)
+        AnswerSaveDialog(names(3))
+        editor.CloseTabToolStripMenuItem.PerformClick()
+        Assert.Equal("a.html", proposedName)
+        Assert.Equal(names(2), editor.KryptonNavigator1.SelectedPage.Text)
+        Assert.Equal({"first", "second", "second", "first"}, names.Select(Function(n) IO.File.ReadAllText(n)))
+        editor.Close()
+        IO.Directory.Delete(folder, True)
     End Sub
 
     <Fact>
