@@ -80,6 +80,7 @@ Public Class Form1Tests
         editor.CloseTabToolStripMenuItem.PerformClick()
         Assert.Equal("a.html", proposedName)
         Assert.Equal(names(2), editor.KryptonNavigator1.SelectedPage.Text)
+        Assert.True(editor.KryptonNavigator1.SelectedPage.Visible)
         Assert.Equal({"first", "second", "second", "first"}, names.Select(Function(n) IO.File.ReadAllText(n)))
         editor.Close()
         IO.Directory.Delete(folder, True)

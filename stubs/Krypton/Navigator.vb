@@ -32,6 +32,15 @@ Namespace Navigator
             If SelectedIndex < TabCount Then MyBase.OnEnter(e)
         End Sub
 
+        ''' <summary>
+        ''' Mono's tab control keeps the index when the selected page is removed, and so does not
+        ''' show the page that moves into it.
+        ''' </summary>
+        Protected Overrides Sub OnControlRemoved(ByVal e As ControlEventArgs)
+            MyBase.OnControlRemoved(e)
+            If SelectedIndex < TabCount Then SelectedTab.Show()
+        End Sub
+
         Public Sub BeginInit() Implements ISupportInitialize.BeginInit
         End Sub
 
