@@ -129,7 +129,7 @@ Module modExportToHtml
         Dim CharLen As Integer
         Dim HTML As New StringBuilder
         Dim ReturnHTML As String
-        Dim Char_Renamed As String
+        Dim CurrentChar As String
         Dim Line As String
         Dim Word As String
         Dim Keywords() As String
@@ -152,25 +152,25 @@ Module modExportToHtml
                 Word = ""
                 Processing = ""
                 For j = 1 To CharLen
-                    Char_Renamed = Mid(Line, j, 1)
+                    CurrentChar = Mid(Line, j, 1)
 
-                    If Char_Renamed = " " Or Char_Renamed = "." Or Char_Renamed = "(" Or Char_Renamed = ")" Then
+                    If CurrentChar = " " Or CurrentChar = "." Or CurrentChar = "(" Or CurrentChar = ")" Then
                         'First, see if the current word is a keyword
                         If IsKeyword(Keywords, Word) Then
                             Word = KeywordTag & Word & EndTag
                         End If
-                        Processing = Processing & Word & Char_Renamed
+                        Processing = Processing & Word & CurrentChar
                         Word = ""
                     Else
 
                         'Look for quotes, the reason is to not allow comment highlighting
                         'inside quotes
-                        If Char_Renamed = """" Then Quote = Not Quote
+                        If CurrentChar = """" Then Quote = Not Quote
 
                         ' This compares the current character plus the next
                         ' Len(CommentCharacter)-1 characters. With "//", "a // b" matches at the
                         ' first slash. An empty CommentCharacter marks no comment.
-                        If CommentCharacter <> "" AndAlso (Char_Renamed & Mid(Line, j + 1, Len(CommentCharacter) - 1) _
+                        If CommentCharacter <> "" AndAlso (CurrentChar & Mid(Line, j + 1, Len(CommentCharacter) - 1) _
                             = CommentCharacter) AndAlso Not Quote Then
                             ' The pending word is kept, and the rest of the line goes, encoded,
                             ' inside the comment tag.
@@ -181,11 +181,11 @@ Module modExportToHtml
                             Exit For
                         Else
                             'make the character able to be put into an HTML page
-                            If Char_Renamed = Chr(34) Then Char_Renamed = "&quot;"
-                            If Char_Renamed = "&" Then Char_Renamed = "&amp;"
-                            If Char_Renamed = "<" Then Char_Renamed = "&lt;"
-                            If Char_Renamed = ">" Then Char_Renamed = "&gt;"
-                            Word = Word & Char_Renamed
+                            If CurrentChar = Chr(34) Then CurrentChar = "&quot;"
+                            If CurrentChar = "&" Then CurrentChar = "&amp;"
+                            If CurrentChar = "<" Then CurrentChar = "&lt;"
+                            If CurrentChar = ">" Then CurrentChar = "&gt;"
+                            Word = Word & CurrentChar
                         End If
                     End If
 

@@ -712,7 +712,7 @@ Public Class talroZa
 
 #End Region
 
-#Region "ListBox Wrapper"
+#Region "RichTextBox Wrapper"
 
 #Region "New"
     ''' <summary>
@@ -761,7 +761,7 @@ Public Class talroZa
     End Function
 #End Region
 
-#Region "HMTARRY Support"
+#Region "modRTF_Net Support"
     Public Function FirstVisibleLine() As Integer
         Return modRTF_Net.FirstVisibleLine(RTF)
     End Function
