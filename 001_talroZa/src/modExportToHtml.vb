@@ -22,7 +22,6 @@ Module modExportToHtml
         Dim NormalStart As String
         Dim Header As String
         Dim Footer As String
-        Dim ReturnCode As String
 
         ' The size comes from SizeInPoints, so a 9.75 point font gives "font-size:9.75pt;".
         Header = "<html><head><title>Source Code</title></head><body style=" & Chr(34) & _
@@ -49,8 +48,7 @@ Module modExportToHtml
                 If IncludeFooter = True Then .Append(Footer)
             End With
         End If
-        ReturnCode = HTML.ToString
-        Return ReturnCode
+        Return HTML.ToString
     End Function
 
     ''' <summary>
@@ -128,7 +126,6 @@ Module modExportToHtml
         Dim j As Integer
         Dim CharLen As Integer
         Dim HTML As New StringBuilder
-        Dim ReturnHTML As String
         Dim CurrentChar As String
         Dim Line As String
         Dim Word As String
@@ -199,8 +196,7 @@ Module modExportToHtml
             .Text = HTML.ToString
         End With
         LockUpdate(False)
-        ReturnHTML = RTF.Text
-        Return ReturnHTML
+        Return RTF.Text
 
     End Function
 

@@ -10,14 +10,13 @@ Module modLockWindowUpdate
     ''' LockUpdate(False) is called.
     ''' </summary>
     Public Sub LockUpdate(ByVal LockIt As Boolean)
-        Dim lngReturnValue As Long
         'locks or unlocks the window from
         'refreshing the supplied window
         If LockIt Then
-            lngReturnValue = LockWindowUpdate(GetDesktopWindow())
+            LockWindowUpdate(GetDesktopWindow())
         Else
             'any window sent to 0 resets to normal mode
-            lngReturnValue = LockWindowUpdate(0)
+            LockWindowUpdate(0)
         End If
     End Sub
 
@@ -26,14 +25,13 @@ Module modLockWindowUpdate
     ''' can be locked at a time.
     ''' </summary>
     Public Sub LockUpdate(ByVal LockIt As Boolean, ByVal hWnd As Integer)
-        Dim lngReturnValue As Long
         'locks or unlocks the window from
         'refreshing the supplied window
         If LockIt Then
-            lngReturnValue = LockWindowUpdate(hWnd)
+            LockWindowUpdate(hWnd)
         Else
             'any window sent to 0 resets to normal mode
-            lngReturnValue = LockWindowUpdate(0)
+            LockWindowUpdate(0)
         End If
     End Sub
 End Module

@@ -32,7 +32,7 @@ Module modRTF_Net
             'In the .net framework, RichTextBoxes are 0 based.
             'accessing the first line is 0.
             Try
-                Return rtf.Lines.GetValue(LineNumber(rtf)).ToString
+                Return rtf.Lines(LineNumber(rtf))
             Catch ex As Exception
                 Return ""
             End Try

@@ -574,16 +574,14 @@ Public Class talroZa
         'Returns the raw HTML for the contents
         RTF_Temp.Clear()
         RTF_Temp.Text = RTF.Text
-        Dim str As String = modExportToHtml.GetExportCode(True, True, True, RTF_Temp, m_TextEditor_KeywordTextColor, m_TextEditor_CommentTextColor, m_TextEditor_NormalTextColor, m_TextEditor_KeywordList, m_TextEditor_KeywordDelimiter, m_TextEditor_CommentCharacter, m_TextEditor_Font)
-        Return str
+        Return modExportToHtml.GetExportCode(True, True, True, RTF_Temp, m_TextEditor_KeywordTextColor, m_TextEditor_CommentTextColor, m_TextEditor_NormalTextColor, m_TextEditor_KeywordList, m_TextEditor_KeywordDelimiter, m_TextEditor_CommentCharacter, m_TextEditor_Font)
     End Function
 
     Public Function ConvertToHTML(ByVal IncludeHeader As Boolean, ByVal IncludeFooter As Boolean, ByVal ColorCode As Boolean) As String
         'Returns the raw HTML for the contents
         RTF_Temp.Clear()
         RTF_Temp.Text = RTF.Text
-        Dim str As String = modExportToHtml.GetExportCode(IncludeHeader, IncludeFooter, ColorCode, RTF_Temp, m_TextEditor_KeywordTextColor, m_TextEditor_CommentTextColor, m_TextEditor_NormalTextColor, m_TextEditor_KeywordList, m_TextEditor_KeywordDelimiter, m_TextEditor_CommentCharacter, m_TextEditor_Font)
-        Return str
+        Return modExportToHtml.GetExportCode(IncludeHeader, IncludeFooter, ColorCode, RTF_Temp, m_TextEditor_KeywordTextColor, m_TextEditor_CommentTextColor, m_TextEditor_NormalTextColor, m_TextEditor_KeywordList, m_TextEditor_KeywordDelimiter, m_TextEditor_CommentCharacter, m_TextEditor_Font)
     End Function
 
     Public Sub ExportToHtml(ByVal Path As String)
@@ -957,8 +955,6 @@ Public Class talroZa
         Dim CommentEnd As Integer = 0
 
         Dim QuoteFlag As Boolean = False
-        ' To keep track of single comments.
-        Dim UseSingleComments As Boolean
 
         'Match any word starting with a letter (used to match keyword list)
         Const strRegexExpression As String = "\b({0})\s*\b"
@@ -1014,7 +1010,6 @@ Public Class talroZa
                 ' so it starts at False.
                 QuoteFlag = False
                 x = 0
-                UseSingleComments = False
                 For x = 1 To Len(Text)
                     currentChar = Mid(Text, x, 1)
 

@@ -84,7 +84,7 @@ Public Class Form1
     End Sub
 
     Private Sub ClearTextToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ClearTextToolStripMenuItem.Click
-        CType(KryptonNavigator1.SelectedPage.Controls(0), FastColoredTextBoxNS.FastColoredTextBox).Text = ""
+        KryptonNavigator1.SelectedPage.Controls(0).Text = ""
     End Sub
 
     Private Sub NewToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NewToolStripMenuItem.Click
