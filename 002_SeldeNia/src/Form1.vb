@@ -92,17 +92,10 @@ Public Class Form1
 
     End Sub
     Private Sub CloseTabToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CloseTabToolStripMenuItem.Click
-        If file <> "" Then
-            SaveFileDialog1.FileName = file
-            If SaveFileDialog1.ShowDialog = Windows.Forms.DialogResult.OK Then
-                CType(KryptonNavigator1.SelectedPage.Controls(0), FastColoredTextBoxNS.FastColoredTextBox).SaveToFile(SaveFileDialog1.FileName, System.Text.Encoding.UTF8)
-                KryptonNavigator1.Pages.Remove(KryptonNavigator1.SelectedPage)
-            End If
-        Else
-            If SaveFileDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
-                CType(KryptonNavigator1.SelectedPage.Controls(0), FastColoredTextBoxNS.FastColoredTextBox).SaveToFile(SaveFileDialog1.FileName, System.Text.Encoding.UTF8)
-                KryptonNavigator1.Pages.Remove(KryptonNavigator1.SelectedPage)
-            End If
+        If file <> "" Then SaveFileDialog1.FileName = file
+        If SaveFileDialog1.ShowDialog = Windows.Forms.DialogResult.OK Then
+            CType(KryptonNavigator1.SelectedPage.Controls(0), FastColoredTextBoxNS.FastColoredTextBox).SaveToFile(SaveFileDialog1.FileName, System.Text.Encoding.UTF8)
+            KryptonNavigator1.Pages.Remove(KryptonNavigator1.SelectedPage)
         End If
         If KryptonNavigator1.Pages.Count = 0 Then newtab()
     End Sub
@@ -112,20 +105,8 @@ Public Class Form1
     End Sub
 
     Private Sub SaveToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SaveToolStripMenuItem.Click
-        If file <> "" Then
-            SaveFileDialog1.FileName = file
-            If SaveFileDialog1.ShowDialog = Windows.Forms.DialogResult.OK Then
-                CType(KryptonNavigator1.SelectedPage.Controls(0), FastColoredTextBoxNS.FastColoredTextBox).SaveToFile(SaveFileDialog1.FileName, System.Text.Encoding.UTF8)
-                file = SaveFileDialog1.FileName
-                KryptonNavigator1.SelectedPage.Text = file
-            End If
-        Else
-            If SaveFileDialog1.ShowDialog = Windows.Forms.DialogResult.OK Then
-                CType(KryptonNavigator1.SelectedPage.Controls(0), FastColoredTextBoxNS.FastColoredTextBox).SaveToFile(SaveFileDialog1.FileName, System.Text.Encoding.UTF8)
-                file = SaveFileDialog1.FileName
-                KryptonNavigator1.SelectedPage.Text = file
-            End If
-        End If
+        If file <> "" Then SaveFileDialog1.FileName = file
+        SaveAsToolStripMenuItem_Click(sender, e)
     End Sub
 
     Private Sub RunToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RunToolStripMenuItem1.Click
